@@ -7,8 +7,8 @@ Imports System.IO
 
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
-    Dim FIDIE As String
-    Dim myPass As Password
+    Dim FIDIE As String = "FIDIE1"
+    Dim myPass As New Password
 #Region " Windows 窗体设计器生成的代码 "
 
 
@@ -194,5 +194,95 @@ Partial Public Class MainForm
         ' Runs after whichever branch completes, and also when FState matches none of them.
         CheckR()
     End Sub
+
+    Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        NotifyIcon1.Text = "URMark:" & UDate.UN
+        '树节点的 Tag 以框架字母开头
+        TreeView1.Nodes(0).Nodes(0).Tag = "L"
+        TreeView1.Nodes(0).Nodes(1).Tag = "N"
+        TreeView1.Nodes(1).Tag = "I"
+        TreeView1.Nodes(2).Tag = "B"
+        TreeView1.Nodes(3).Tag = "C"
+        TreeView1.Nodes(4).Tag = "R"
+        CheckR()
+    End Sub
+
+    Private Sub 登陆LToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 登陆LToolStripMenuItem.Click, NotifyIcon1.DoubleClick
+        Me.WindowState = FormWindowState.Normal
+        Me.Activate()
+    End Sub
+
+    Private Sub TreeView1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TreeView1.Click
+        TVSelect()
+    End Sub
+
+    ''' <summary>
+    ''' Lists the rows of the selected frame (or folder) in ListView1: ListView1.Tag holds the frame,
+    ''' each item's Tag its FID. The IE frame lists the rows linked to the IE favourites set in use.
+    ''' </summary>
+    Friend Sub TVSelect()
+        If TreeView1.SelectedNode Is Nothing OrElse TreeView1.SelectedNode.Tag Is Nothing Then Exit Sub
+        ListView1.Tag = TreeView1.SelectedNode.Tag
+        ListView1.Items.Clear()
+        Dim Filter As String = "FrameID='" & ListView1.Tag & "'"
+        If UDate.mySet.Tables("S01").Select("FrameName='" & Strings.Left(ListView1.Tag, 1) & "'")(0)("FState").ToString = "IE" Then
+            Filter = "Type='F' and " & FIDIE & "<>''"
+        End If
+        For Each r As DataRow In UDate.mySet.Tables("F01").Select(Filter)
+            Dim myItem As ListViewItem = ListView1.Items.Add(r("FName").ToString, IIf(r("Type").ToString = "D", 1, 0))
+            myItem.SubItems.Add(r("FUrl").ToString)
+            myItem.Tag = r("FID").ToString
+        Next
+        ToolStripStatusLabel1.Text = TreeView1.SelectedNode.Text & "：" & ListView1.Items.Count & "个收藏"
+    End Sub
+
+    ''' <summary>
+    ''' Brings the recycle bin node's icon and the 清空回收站 menu item up to date with whether frame R
+    ''' holds anything.
+    ''' </summary>
+    Private Sub CheckR()
+        Dim Full As Boolean = UDate.mySet.Tables("F01").Select("FrameID='R'").Length > 0
+        M1_ClearRecycled.Enabled = Full
+        TreeView1.Nodes(4).ImageIndex = IIf(Full, 5, 4)
+        TreeView1.Nodes(4).SelectedImageIndex = TreeView1.Nodes(4).ImageIndex
+    End Sub
+
+    ''' <summary>
+    ''' True, with a message, when adding AddNum rows to the store of Frame (local or network) would pass
+    ''' its capacity: maxLocalFileNum for the local store, MaxFileNum for the network.
+    ''' </summary>
+    Private Function CheckFileNum(ByVal Frame As String, ByVal AddNum As Integer) As Boolean
+        Dim FState As String = UDate.mySet.Tables("S01").Select("FrameName='" & Frame & "'")(0)("FState").ToString
+        Dim n As Integer = AddNum
+        For Each r As DataRow In UDate.mySet.Tables("S01").Select("FState='" & FState & "'")
+            n += UDate.mySet.Tables("F01").Select("substring(FrameID,1,1)='" & r("FrameName") & "'").Length
+        Next
+        If n < IIf(FState = "Loc", UDate.maxLocalFileNum, UDate.MaxFileNum) Then Return False
+        MsgBox("收藏夹容量已满，请先清理或充值！", MsgBoxStyle.Exclamation, "容量已满")
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Saves a new row, with a new FID, into the database that its frame's FState names (local, or the
+    ''' server under the user's UID), and when AddToSet also into UDate.mySet.
+    ''' </summary>
+    Private Function SaveRowToBase(ByVal myRow As DataRow, ByVal AddToSet As Boolean) As ReturnStr
+        Dim Frame As DataRow = UDate.mySet.Tables("S01").Select("FrameName='" & Strings.Left(myRow("FrameID"), 1) & "'")(0)
+        myRow("FID") = Frame("FrameName") & Format(Now, "yyMMddHHmmssfff") & myPass.GetXStr(4)
+        Dim Cows As String = "FID,FName,FUrl,FUrlMain,FIconF,FIconID,FWPath,FRemark,Type,FrameID,FIDIE1,FIDIE2,FIDIE3"
+        Dim Values As String = ""
+        For Each Cow As String In Cows.Split(","c)
+            Values = Values & ",'" & Replace(myRow(Cow).ToString, "'", "''") & "'"
+        Next
+        Dim MyReturnStr As ReturnStr
+        If Frame("FState").ToString = "Net" Then
+            MyReturnStr = New DataBase("SQL").ExecuteNonQuery("insert into " & Frame("Tab") & " (UID," & Cows & ") values ('" & _
+                Replace(UDate.UN, "'", "''") & "'" & Values & ")", myPass.ServiceStr("１加文件数据"))
+        Else
+            MyReturnStr = New DataBase("Access").ExecuteNonQuery("insert into " & Frame("Tab") & " (" & Cows & ") values (" & Mid(Values, 2) & ")", UDate.myConStr)
+        End If
+        If MyReturnStr.Result And AddToSet Then UDate.mySet.Tables("F01").Rows.Add(myRow)
+        Return MyReturnStr
+    End Function
 
 End Class

@@ -1,6 +1,22 @@
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+    'Form 重写 Dispose，以清理组件列表。
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Windows 窗体设计器所必需的
+    Private components As System.ComponentModel.IContainer
+
     Friend WithEvents TreeView1 As System.Windows.Forms.TreeView
     Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
     Friend WithEvents ListView1 As System.Windows.Forms.ListView
@@ -44,5 +60,60 @@ Partial Public Class MainForm
     Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
     Friend WithEvents M2_ViewIcon As System.Windows.Forms.MenuItem
     Friend WithEvents M2_ViewList As System.Windows.Forms.MenuItem
+    Friend WithEvents ContextMenu1 As System.Windows.Forms.ContextMenu
+    Friend WithEvents ContextMenu2 As System.Windows.Forms.ContextMenu
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents FileSystemWatcher3 As System.IO.FileSystemWatcher
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents ImageList2 As System.Windows.Forms.ImageList
+    Friend WithEvents ImageList3 As System.Windows.Forms.ImageList
+    Friend WithEvents M1_Copy As System.Windows.Forms.MenuItem
+    Friend WithEvents M1_Cut As System.Windows.Forms.MenuItem
+    Friend WithEvents M1_Del As System.Windows.Forms.MenuItem
+    Friend WithEvents M1_Logout As System.Windows.Forms.MenuItem
+    Friend WithEvents M1_Past As System.Windows.Forms.MenuItem
+    Friend WithEvents M1_Rename As System.Windows.Forms.MenuItem
+    Friend WithEvents M1_add As System.Windows.Forms.MenuItem
+    Friend WithEvents M2_Add As System.Windows.Forms.MenuItem
+    Friend WithEvents M2_Copy As System.Windows.Forms.MenuItem
+    Friend WithEvents M2_Cut As System.Windows.Forms.MenuItem
+    Friend WithEvents M2_Del As System.Windows.Forms.MenuItem
+    Friend WithEvents M2_List As System.Windows.Forms.MenuItem
+    Friend WithEvents M2_Open As System.Windows.Forms.MenuItem
+    Friend WithEvents M2_Past As System.Windows.Forms.MenuItem
+    Friend WithEvents M2_Rename As System.Windows.Forms.MenuItem
+    Friend WithEvents M2_Shear As System.Windows.Forms.MenuItem
+    Friend WithEvents M2_ViewTitle As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem21 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem25 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem26 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem29 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem30 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem31 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem32 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents NotifyIcon1 As System.Windows.Forms.NotifyIcon
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents TCreateD As System.Windows.Forms.Timer
+    Friend WithEvents TestToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents 关于AToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 关于URMarkAToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 工具TToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 意见和建议ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 搜索SToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 文件FToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 注销LToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 注销用户UToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 登陆LToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 统计CToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 软件升级DToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 软件注册ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 退出QToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 退出QToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
 
 End Class

@@ -48,7 +48,7 @@ Public Class Password
 
         '第一段加密,mycode1
         For i = 0 To Pass.Length - 1
-            strMyCode1 = strMyCode1 & Chr$(mypass(i) - (20 + yz(i)))
+            strMyCode1 = strMyCode1 & Chr(mypass(i) - (20 + yz(i)))
             mysum = mysum + mypass(i) - (20 + yz(i))
         Next
         mysum = Int(mysum / Pass.Length / 10) * 10
