@@ -30,6 +30,51 @@ Public Class Stand
         Assert.True(URMark.SubMain.LoadBase())
     End Sub
 
+    Private Shared ReadOnly myPass As New URMark.Password
+    Private Shared Count As Integer
+
+    'A new user on the server (password "secret1"), who is also UDate.UN from now on.
+    Public Shared Function User() As String
+        Count += 1
+        URMark.UDate.UN = "user" & Count & Port
+        Assert.True(New URMark.DataBase("SQL").ExecuteNonQuery("insert into P01 (UID,UName,UPass,MaxFileNum,UState,SaveSite,MainPage,KillLinks) values ('" &
+            URMark.UDate.UN & "','Tester','" & myPass.DesIn("secret1", myPass.PassOut(URMark.UDate.myKey)) & "',100,'Normal','N','http://www.homepage.example/',-1)", myPass.ServiceStr("０注册新用户")).Result)
+        Return URMark.UDate.UN
+    End Function
+
+    'A favourite of frame Frame (and IE link FIDIE1) for that user: on the server for N, else in the local database.
+    Public Shared Function Add(ByVal Frame As String, ByVal Name As String, Optional ByVal FIDIE1 As String = "") As String
+        Count += 1
+        Dim FID As String = Frame & Count & URMark.UDate.UN
+        Dim Values As String = "'" & FID & "','" & Name & "','http://" & Name & ".example/','F','" & Frame & "','" & FIDIE1 & "','',''"
+        If Frame = "N" Then
+            Assert.True(New URMark.DataBase("SQL").ExecuteNonQuery("insert into F01 (UID,FID,FName,FUrl,Type,FrameID,FIDIE1,FIDIE2,FIDIE3) values ('" &
+                URMark.UDate.UN & "'," & Values & ")", myPass.ServiceStr("１加文件数据")).Result)
+        Else
+            Assert.True(New URMark.DataBase("Access").ExecuteNonQuery("insert into F01 (FID,FName,FUrl,Type,FrameID,FIDIE1,FIDIE2,FIDIE3) values (" &
+                Values & ")", URMark.UDate.myConStr).Result)
+        End If
+        Return FID
+    End Function
+
+    'Signs UID in through Login and shows MainForm, as Sub Main does.
+    Public Shared Function Open(ByVal UID As String) As URMark.MainForm
+        Dim l As New URMark.Login
+        l.ComboBox1.Text = UID
+        l.TextBox6.Text = "secret1"
+        Assert.True(l.SignIn())
+        Dim f As New URMark.MainForm
+        f.Show()
+        Return f
+    End Function
+
+    'The FIDs that ListView1 lists once node is selected as TreeView1.Click selects it.
+    Public Shared Function List(ByVal f As URMark.MainForm, ByVal node As TreeNode) As String()
+        f.TreeView1.SelectedNode = node
+        f.TVSelect()
+        Return f.ListView1.Items.Cast(Of ListViewItem).Select(Function(i) CStr(i.Tag)).ToArray
+    End Function
+
     'Answers every MsgBox shown from now on this thread with r, and keeps their texts in Said.
     Public Shared Sub Answer(ByVal r As DialogResult)
         If Clock IsNot Nothing Then Clock.Dispose()

@@ -148,6 +148,7 @@ Public Class StubServer
                 w.WriteStartElement("soap", "Fault", SoapNs)
                 w.WriteElementString("faultcode", "soap:Server")
                 w.WriteElementString("faultstring", CStr(result))
+                w.WriteElementString("detail", "")
             Else
                 w.WriteStartElement(Name & "Response", Ns)
                 w.WriteStartElement(Name & "Result", Ns)
