@@ -17,6 +17,7 @@ Public Class Stand
     End Property
     Public Shared Said As New List(Of String)
     Private Shared Reply As DialogResult
+    Private Shared OnDialog As Action(Of Form)
     Private Shared WithEvents Clock As Timer
 
     Shared Sub New()
@@ -42,12 +43,12 @@ Public Class Stand
         Return URMark.UDate.UN
     End Function
 
-    'A favourite of frame Frame (and IE link FIDIE1) for that user: on the server for N, else in the local database.
+    'A favourite of frame Frame (and IE link FIDIE1) for that user: on the server for N and B, else in the local database.
     Public Shared Function Add(ByVal Frame As String, ByVal Name As String, Optional ByVal FIDIE1 As String = "") As String
         Count += 1
         Dim FID As String = Frame & Count & URMark.UDate.UN
         Dim Values As String = "'" & FID & "','" & Name & "','http://" & Name & ".example/','F','" & Frame & "','" & FIDIE1 & "','',''"
-        If Frame = "N" Then
+        If Frame = "N" Or Frame = "B" Then
             Assert.True(New URMark.DataBase("SQL").ExecuteNonQuery("insert into F01 (UID,FID,FName,FUrl,Type,FrameID,FIDIE1,FIDIE2,FIDIE3) values ('" &
                 URMark.UDate.UN & "'," & Values & ")", myPass.ServiceStr("１加文件数据")).Result)
         Else
@@ -75,11 +76,19 @@ Public Class Stand
         Return f.ListView1.Items.Cast(Of ListViewItem).Select(Function(i) CStr(i.Tag)).ToArray
     End Function
 
-    'Answers every MsgBox shown from now on this thread with r, and keeps their texts in Said.
-    Public Shared Sub Answer(ByVal r As DialogResult)
+    'Selects the item FID in the list of node, as a click does.
+    Public Shared Sub Pick(ByVal f As URMark.MainForm, ByVal node As TreeNode, ByVal FID As String)
+        List(f, node)
+        f.ListView1.Items.Cast(Of ListViewItem).Single(Function(i) CStr(i.Tag) = FID).Selected = True
+    End Sub
+
+    'Answers every MsgBox shown from now on this thread with r, and keeps their texts in Said; the first
+    'other modal form shown is handed to Dialog.
+    Public Shared Sub Answer(ByVal r As DialogResult, Optional ByVal Dialog As Action(Of Form) = Nothing)
         If Clock IsNot Nothing Then Clock.Dispose()
         Said.Clear()
         Reply = r
+        OnDialog = Dialog
         Clock = New Timer
         Clock.Interval = 50
         Clock.Start()
@@ -90,6 +99,10 @@ Public Class Stand
             If f.GetType.Name = "MessageBoxForm" Then
                 Said.Add(CStr(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 f.DialogResult = Reply
+            ElseIf f.Modal AndAlso OnDialog IsNot Nothing Then
+                Dim Act As Action(Of Form) = OnDialog
+                OnDialog = Nothing
+                f.BeginInvoke(Act, f)
             End If
         Next
     End Sub

@@ -285,4 +285,94 @@ Partial Public Class MainForm
         Return MyReturnStr
     End Function
 
+    Private Sub TreeView1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeView1.MouseDown
+        Dim myNode As TreeNode = TreeView1.GetNodeAt(e.X, e.Y)
+        If myNode IsNot Nothing Then TreeView1.SelectedNode = myNode
+    End Sub
+
+    Private Sub TreeView1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeView1.MouseMove
+        Dim myNode As TreeNode = TreeView1.GetNodeAt(e.X, e.Y)
+        If myNode IsNot Nothing Then ToolStripStatusLabel1.Text = myNode.FullPath
+    End Sub
+
+    '右键菜单按框架的权限(S01)启用
+    Private Sub TreeView1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeView1.MouseUp
+        Dim Frame As DataRow = FrameRow(TreeView1.SelectedNode?.Tag)
+        M1_add.Enabled = Frame IsNot Nothing AndAlso Frame("Addable")
+        M1_Rename.Enabled = M1_add.Enabled
+        M1_Del.Enabled = Frame IsNot Nothing AndAlso Frame("Delable")
+        CheckR()
+    End Sub
+
+    Private Sub ListView1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseUp
+        Dim Frame As DataRow = FrameRow(ListView1.Tag)
+        Dim Selected As Boolean = ListView1.SelectedItems.Count > 0
+        M2_Add.Enabled = Frame IsNot Nothing AndAlso Frame("Addable")
+        M2_Rename.Enabled = M2_Add.Enabled And Selected
+        M2_Del.Enabled = Frame IsNot Nothing AndAlso Frame("Delable") And Selected
+        M2_Perpaty.Enabled = Selected
+        M2_ClearLink.Enabled = Selected
+        ToolStripStatusLabel1.Text = "选定 " & ListView1.SelectedItems.Count & " 个收藏"
+    End Sub
+
+    '标记(Tag)首字母所指框架在 S01 中的行，没有时为 Nothing
+    Private Function FrameRow(ByVal myTag As Object) As DataRow
+        Dim Rows() As DataRow = UDate.mySet.Tables("S01").Select("FrameName='" & Strings.Left(CStr(myTag), 1) & "'")
+        If Rows.Length = 0 Then Return Nothing
+        Return Rows(0)
+    End Function
+
+    Private Sub M2_Review_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles M2_Review.Click
+        TVSelect()
+    End Sub
+
+    Private Sub M2_ViewIcon_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles M2_ViewIcon.Click
+        ListView1.View = View.LargeIcon
+    End Sub
+
+    Private Sub M2_ViewList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles M2_ViewList.Click
+        ListView1.View = View.List
+    End Sub
+
+    Private Sub M2_Del_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles M2_Del.Click
+        If ListView1.SelectedItems.Count > 0 Then DelItems()
+    End Sub
+
+    '属性：Info 的 Tag 是所选收藏的 FID，关闭后列表显示保存的值
+    Private Sub M2_Perpaty_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles M2_Perpaty.Click
+        If ListView1.SelectedItems.Count = 0 Then Exit Sub
+        Dim myRow As DataRow = UDate.mySet.Tables("F01").Select("FID='" & Replace(ListView1.SelectedItems(0).Tag, "'", "''") & "'")(0)
+        Dim myInfo As New Info
+        myInfo.Tag = myRow("FID").ToString
+        myInfo.Label1.Text = myRow("FName").ToString
+        myInfo.Text_FName.Text = myRow("FName").ToString
+        myInfo.Text_FUrl.Text = myRow("FUrl").ToString
+        myInfo.Text_FRemark.Text = myRow("FRemark").ToString
+        myInfo.TextBox4.Text = TreeView1.SelectedNode.FullPath
+        myInfo.Button_Use.Enabled = False
+        AddHandler myInfo.Disposed, AddressOf M2_Review_Click
+        myInfo.Show(Me)
+    End Sub
+
+    '清空回收站：删除本地数据库和缓存中框架 R 的收藏
+    Private Sub M1_ClearRecycled_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles M1_ClearRecycled.Click
+        If MsgBox("确实要清空回收站吗？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "清空回收站") <> MsgBoxResult.Yes Then Exit Sub
+        Dim a As New DataBase("Access")
+        If Not a.Delete(FrameRow("R")("Tab"), "FrameID like 'R%'", UDate.myConStr) Then
+            MsgBox(a.ErrMsg)
+            Exit Sub
+        End If
+        For Each myRow As DataRow In UDate.mySet.Tables("F01").Select("FrameID like 'R%'")
+            myRow.Delete()
+        Next
+        UDate.mySet.Tables("F01").AcceptChanges()
+        TVSelect()
+        CheckR()
+    End Sub
+
+    Private Sub 软件注册ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 软件注册ToolStripMenuItem.Click
+        Dim myReg As New EnterReg
+        myReg.ShowDialog(Me)
+    End Sub
+
 End Class
