@@ -43,11 +43,12 @@ Public Class Stand
         Return URMark.UDate.UN
     End Function
 
-    'A favourite of frame Frame (and IE link FIDIE1) for that user: on the server for N and B, else in the local database.
-    Public Shared Function Add(ByVal Frame As String, ByVal Name As String, Optional ByVal FIDIE1 As String = "") As String
+    'A favourite (or, of Type D, a folder) of frame Frame and IE link FIDIE1 for that user: on the server for
+    'N and B, else in the local database.
+    Public Shared Function Add(ByVal Frame As String, ByVal Name As String, Optional ByVal FIDIE1 As String = "", Optional ByVal Type As String = "F") As String
         Count += 1
         Dim FID As String = Frame & Count & URMark.UDate.UN
-        Dim Values As String = "'" & FID & "','" & Name & "','http://" & Name & ".example/','F','" & Frame & "','" & FIDIE1 & "','',''"
+        Dim Values As String = "'" & FID & "','" & Name & "','http://" & Name & ".example/','" & Type & "','" & Frame & "','" & FIDIE1 & "','',''"
         If Frame = "N" Or Frame = "B" Then
             Assert.True(New URMark.DataBase("SQL").ExecuteNonQuery("insert into F01 (UID,FID,FName,FUrl,Type,FrameID,FIDIE1,FIDIE2,FIDIE3) values ('" &
                 URMark.UDate.UN & "'," & Values & ")", myPass.ServiceStr("１加文件数据")).Result)

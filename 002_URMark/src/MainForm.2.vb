@@ -205,6 +205,9 @@ Partial Public Class MainForm
         TreeView1.Nodes(3).Tag = "C"
         TreeView1.Nodes(4).Tag = "R"
         CheckR()
+        Directory.CreateDirectory(UDate.FavoritePathStr)
+        FileSystemWatcher1.Path = UDate.FavoritePathStr
+        FileSystemWatcher2.Path = UDate.FavoritePathStr
     End Sub
 
     Private Sub 登陆LToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 登陆LToolStripMenuItem.Click, NotifyIcon1.DoubleClick
@@ -374,5 +377,91 @@ Partial Public Class MainForm
         Dim myReg As New EnterReg
         myReg.ShowDialog(Me)
     End Sub
+
+    '切换IE收藏夹：FIDIE 指向工作/娱乐/私人一套，把这套收藏写进收藏夹目录
+    Private Sub MenuItem14_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem14.Click, MenuItem15.Click, MenuItem16.Click, _
+            工作收藏夹ToolStripMenuItem.Click, 娱乐收藏夹ToolStripMenuItem.Click, 私人收藏ToolStripMenuItem.Click
+        If sender Is MenuItem14 Or sender Is 工作收藏夹ToolStripMenuItem Then FIDIE = "FIDIE1"
+        If sender Is MenuItem15 Or sender Is 娱乐收藏夹ToolStripMenuItem Then FIDIE = "FIDIE2"
+        If sender Is MenuItem16 Or sender Is 私人收藏ToolStripMenuItem Then FIDIE = "FIDIE3"
+        WriteFavorites(UDate.mySet.Tables("F01").Select(FIDIE & "<>''"), FIDIE)
+        TVSelect()
+    End Sub
+
+    '把网络/本地收藏夹(框架 N/L)按 FrameID 写进收藏夹目录
+    Private Sub 网络收藏夹ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 网络收藏夹ToolStripMenuItem.Click, 本地收藏夹ToolStripMenuItem.Click
+        WriteFavorites(UDate.mySet.Tables("F01").Select("FrameID like '" & IIf(sender Is 网络收藏夹ToolStripMenuItem, "N", "L") & "%'"), "FrameID")
+    End Sub
+
+    '清空收藏夹目录后写进 Rows，FrameStr 列给出目录层次；其间两个监视器不报删除
+    Private Sub WriteFavorites(ByVal Rows() As DataRow, ByVal FrameStr As String)
+        Dim ya As New YwFiles
+        FileSystemWatcher1.EnableRaisingEvents = False
+        FileSystemWatcher2.EnableRaisingEvents = False
+        ya.DelPath(UDate.FavoritePathStr)
+        ya.Rows2Path(Rows, UDate.FavoritePathStr, FrameStr)
+        FileSystemWatcher1.EnableRaisingEvents = True
+        FileSystemWatcher2.EnableRaisingEvents = True
+    End Sub
+
+    Private Sub M2_ClearLink_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles M2_ClearLink.Click
+        For Each myItem As ListViewItem In ListView1.SelectedItems
+            ClearLink(UDate.mySet.Tables("F01").Select("FID='" & Replace(myItem.Tag, "'", "''") & "'")(0))
+        Next
+        TVSelect()
+    End Sub
+
+    ''' <summary>
+    ''' Clears the IE link (column FIDIE) of a row: a network row through the service, a local one in the
+    ''' local database, then the cache; and deletes its .url file from the Favorites folder.
+    ''' </summary>
+    Private Sub ClearLink(ByVal myRow As DataRow)
+        If myRow(FIDIE).ToString = "" Then Exit Sub
+        Dim Frame As DataRow = FrameRow(myRow("FrameID"))
+        Dim SqlStr As String = "update " & Frame("Tab") & " set " & FIDIE & "='' where FID='" & Replace(myRow("FID"), "'", "''") & "'"
+        Dim MyReturnStr As ReturnStr
+        If Frame("FState").ToString = "Net" Then
+            MyReturnStr = New DataBase("SQL").ExecuteNonQuery(SqlStr, myPass.ServiceStr("１改文件链接"))
+        Else
+            MyReturnStr = New DataBase("Access").ExecuteNonQuery(SqlStr, UDate.myConStr)
+        End If
+        If Not MyReturnStr.Result Then
+            MsgBox(MyReturnStr.Msg)
+            Exit Sub
+        End If
+        Dim drList() As DataRow = UDate.mySet.Tables("F01").Select("Type='D' and " & FIDIE & "<>''")
+        Dim tempFile As New FileInfo(UDate.FavoritePathStr & "\" & New YwFiles().GetMyPath(drList, myRow(FIDIE).ToString, FIDIE) & CheckChar(myRow("FName").ToString) & ".url")
+        If tempFile.Exists Then tempFile.Delete()
+        myRow(FIDIE) = ""
+        myRow.AcceptChanges()
+    End Sub
+
+    '收藏夹目录中删去了 .url 文件：清除对应收藏的IE链接
+    Private Sub FileSystemWatcher2_Deleted(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs) Handles FileSystemWatcher2.Deleted
+        Dim Rows() As DataRow = LinkedRows("F", e.FullPath)
+        For Each myRow As DataRow In Rows
+            ClearLink(myRow)
+        Next
+        If Rows.Length > 0 Then TVSelect()
+    End Sub
+
+    '删去了目录：清除它和其中各收藏的IE链接
+    Private Sub FileSystemWatcher1_Deleted(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs) Handles FileSystemWatcher1.Deleted
+        Dim Rows() As DataRow = LinkedRows("D", e.FullPath)
+        For Each myDir As DataRow In Rows
+            For Each myRow As DataRow In UDate.mySet.Tables("F01").Select(FIDIE & " like '" & myDir(FIDIE) & "%'")
+                ClearLink(myRow)
+            Next
+        Next
+        If Rows.Length > 0 Then TVSelect()
+    End Sub
+
+    '收藏夹目录中 FullPath 处的 .url 文件(myType F)或目录(myType D)所对应的、链接在当前IE收藏夹的收藏
+    Private Function LinkedRows(ByVal myType As String, ByVal FullPath As String) As DataRow()
+        Dim drList() As DataRow = UDate.mySet.Tables("F01").Select("Type='D' and " & FIDIE & "<>''")
+        Dim myPath As String = FullPath.Substring(Len(UDate.FavoritePathStr) + 1).Replace("/", "\") & IIf(myType = "D", "\", "")
+        Return UDate.mySet.Tables("F01").Select("Type='" & myType & "' and " & FIDIE & "<>''").Where(Function(r) _
+            New YwFiles().GetMyPath(drList, r(FIDIE).ToString, FIDIE) & IIf(myType = "F", CheckChar(r("FName").ToString) & ".url", "") = myPath).ToArray
+    End Function
 
 End Class

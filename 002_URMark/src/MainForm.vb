@@ -706,7 +706,7 @@ Partial Public Class MainForm
         'FileSystemWatcher2
         '
         Me.FileSystemWatcher2.EnableRaisingEvents = True
-        Me.FileSystemWatcher2.Filter = "*.Url"
+        Me.FileSystemWatcher2.Filter = "*.url"
         Me.FileSystemWatcher2.IncludeSubdirectories = True
         Me.FileSystemWatcher2.NotifyFilter = System.IO.NotifyFilters.FileName
         Me.FileSystemWatcher2.SynchronizingObject = Me

@@ -17,7 +17,9 @@ Module SubMain
         Friend Shared CloseTime As DateTime
         Friend Shared PWLong As Integer = 15
         Friend Shared SoftVer As String = "20060701"
-        Friend Shared FavoritePathStr As String = Environment.GetFolderPath(Environment.SpecialFolder.Favorites)
+        '收藏夹目录：Windows 的收藏夹；Mono 下它为空，用主目录中的 Favorites
+        Friend Shared FavoritePathStr As String = If(Environment.GetFolderPath(Environment.SpecialFolder.Favorites) <> "",
+            Environment.GetFolderPath(Environment.SpecialFolder.Favorites), Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "Favorites"))
     End Class
 
     Public Sub Main()
