@@ -17,7 +17,8 @@ Public Class Stand
     End Property
     Public Shared Said As New List(Of String)
     Private Shared Reply As DialogResult
-    Private Shared OnDialog As Action(Of Form)
+    Private Shared OnDialog As Queue(Of Action(Of Form))
+    Private Shared Handed As New List(Of Form)
     Private Shared WithEvents Clock As Timer
 
     Shared Sub New()
@@ -83,27 +84,34 @@ Public Class Stand
         f.ListView1.Items.Cast(Of ListViewItem).Single(Function(i) CStr(i.Tag) = FID).Selected = True
     End Sub
 
-    'Answers every MsgBox shown from now on this thread with r, and keeps their texts in Said; the first
-    'other modal form shown is handed to Dialog.
-    Public Shared Sub Answer(ByVal r As DialogResult, Optional ByVal Dialog As Action(Of Form) = Nothing)
+    'Answers every MsgBox shown from now on this thread with r, and keeps their texts in Said; each other
+    'modal form shown, in turn, is handed to the next of Dialogs.
+    Public Shared Sub Answer(ByVal r As DialogResult, ByVal ParamArray Dialogs() As Action(Of Form))
         If Clock IsNot Nothing Then Clock.Dispose()
         Said.Clear()
         Reply = r
-        OnDialog = Dialog
+        OnDialog = New Queue(Of Action(Of Form))(Dialogs)
         Clock = New Timer
         Clock.Interval = 50
         Clock.Start()
     End Sub
+
+    'Types Text into an InputBox and presses its OK.
+    Public Shared Function Type(ByVal Text As String) As Action(Of Form)
+        Return Sub(f)
+                   f.Controls.OfType(Of TextBox).First.Text = Text
+                   CType(f.AcceptButton, Button).PerformClick()
+               End Sub
+    End Function
 
     Private Shared Sub Clock_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Clock.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
             If f.GetType.Name = "MessageBoxForm" Then
                 Said.Add(CStr(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 f.DialogResult = Reply
-            ElseIf f.Modal AndAlso OnDialog IsNot Nothing Then
-                Dim Act As Action(Of Form) = OnDialog
-                OnDialog = Nothing
-                f.BeginInvoke(Act, f)
+            ElseIf f.Modal AndAlso OnDialog.Count > 0 AndAlso Not Handed.Contains(f) Then
+                Handed.Add(f)
+                f.BeginInvoke(OnDialog.Dequeue, f)
             End If
         Next
     End Sub

@@ -5,9 +5,15 @@ Public Class Login
         '列出在本机登记过的用户
         Dim ds As New DataSet
         Dim a As New DataBase("Access")
-        a.Fill("Select UID from P01", ds, "P01", UDate.myConStr)
+        a.Fill("Select * from P01", ds, "P01", UDate.myConStr)
         For Each r As DataRow In ds.Tables("P01").Rows
             ComboBox1.Items.Add(r("UID").ToString)
+        Next
+        '自动登录的用户不必再输入密码
+        For Each r As DataRow In ds.Tables("P01").Select("AutoLogin = True")
+            ComboBox1.Text = r("UID").ToString
+            TextBox6.Text = myPass.DesOut(r("UPass").ToString, myPass.PassOut(UDate.myKey))
+            If SignIn() Then Me.DialogResult = DialogResult.OK
         Next
     End Sub
 
@@ -41,6 +47,11 @@ Public Class Login
             End If
         End With
         UDate.maxLocalFileNum = UDate.MaxFileNum * UDate.LocalFN
+        '本机的 P01 记下在这里登录过的用户
+        If a.GetInt("P01", "Count(*)", "UID='" & Replace(UDate.UN, "'", "''") & "'", UDate.myConStr) = 0 Then
+            a.Insert("P01", "UID,UPass,UName,MaxFileNum", "'" & Replace(UDate.UN, "'", "''") & "','" & ds.Tables("P01").Rows(0)("UPass") & "','" & _
+                Replace(ds.Tables("P01").Rows(0)("UName").ToString, "'", "''") & "'," & UDate.LocalFN, UDate.myConStr)
+        End If
         If UDate.mySet.Tables.Contains("F01") Then UDate.mySet.Tables.Remove("F01")
         If Not a.Fill("Select * from F01", UDate.mySet, "F01", UDate.myConStr) Then
             MsgBox(a.ErrMsg)

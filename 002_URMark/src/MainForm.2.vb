@@ -205,6 +205,7 @@ Partial Public Class MainForm
         TreeView1.Nodes(3).Tag = "C"
         TreeView1.Nodes(4).Tag = "R"
         CheckR()
+        自动登录AToolStripMenuItem.Checked = New DataBase("Access").GetInt("P01", "Count(*)", "AutoLogin=1 and UID='" & Replace(UDate.UN, "'", "''") & "'", UDate.myConStr) > 0
         Directory.CreateDirectory(UDate.FavoritePathStr)
         FileSystemWatcher1.Path = UDate.FavoritePathStr
         FileSystemWatcher2.Path = UDate.FavoritePathStr
@@ -463,5 +464,72 @@ Partial Public Class MainForm
         Return UDate.mySet.Tables("F01").Select("Type='" & myType & "' and " & FIDIE & "<>''").Where(Function(r) _
             New YwFiles().GetMyPath(drList, r(FIDIE).ToString, FIDIE) & IIf(myType = "F", CheckChar(r("FName").ToString) & ".url", "") = myPath).ToArray
     End Function
+
+    '密码修改：新密码输入两次，存进服务器和本机的 P01(加密，与注册时相同)
+    Private Sub 密码修改ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 密码修改ToolStripMenuItem.Click
+        Dim NewPass As String = InputBox("请输入新密码(6-" & UDate.PWLong & "位)：", "密码修改")
+        If NewPass = "" Then Exit Sub
+        If myPass.CheckPass(NewPass) <> "True" Then
+            MsgBox(myPass.CheckPass(NewPass), MsgBoxStyle.Exclamation, "密码修改")
+            Exit Sub
+        End If
+        If InputBox("请再次输入新密码：", "密码修改") <> NewPass Then
+            MsgBox("两次密码填写不相同！", MsgBoxStyle.Exclamation, "密码修改")
+            Exit Sub
+        End If
+        Dim UpString As String = "UPass='" & myPass.DesIn(NewPass, myPass.PassOut(UDate.myKey)) & "'"
+        Dim Filter As String = "UID='" & Replace(UDate.UN, "'", "''") & "'"
+        Dim d As New DataBase("SQL")
+        If Not d.Update("P01", UpString, Filter, myPass.ServiceStr("１改用户密码")) Then
+            MsgBox(d.ErrMsg, MsgBoxStyle.Exclamation, "密码修改")
+            Exit Sub
+        End If
+        Call New DataBase("Access").Update("P01", UpString, Filter, UDate.myConStr)
+        MsgBox("密码修改成功！", MsgBoxStyle.Information, "密码修改")
+    End Sub
+
+    '自动登录：记在本机的 P01，只有一个用户自动登录
+    Private Sub 自动登录AToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 自动登录AToolStripMenuItem.Click
+        自动登录AToolStripMenuItem.Checked = Not 自动登录AToolStripMenuItem.Checked
+        Dim a As New DataBase("Access")
+        a.Update("P01", "AutoLogin=0", "AutoLogin=1", UDate.myConStr)
+        If 自动登录AToolStripMenuItem.Checked Then a.Update("P01", "AutoLogin=1", "UID='" & Replace(UDate.UN, "'", "''") & "'", UDate.myConStr)
+    End Sub
+
+    '设置：用户 P01 中注册时写下的主页、保存网站、清除死链接
+    Private Sub 设置ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 设置ToolStripMenuItem.Click
+        Dim d As New DataBase("SQL")
+        Dim ds As New DataSet
+        Dim Filter As String = "UID='" & Replace(UDate.UN, "'", "''") & "'"
+        If Not d.Fill("Select MainPage,SaveSite,KillLinks from P01 where " & Filter, ds, "P01", myPass.ServiceStr("１读用户信息")) Then Exit Sub
+        With ds.Tables("P01").Rows(0)
+            Dim MainPage As String = InputBox("主页：", "设置", .Item("MainPage").ToString)
+            If MainPage = "" Then Exit Sub
+            Dim SaveSite As String = IIf(MsgBox("保存访问过的网站吗？(现在：" & .Item("SaveSite") & ")", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "设置") = MsgBoxResult.Yes, "Y", "N")
+            Dim KillLinks As Integer = IIf(MsgBox("自动清除失效的链接吗？(现在：" & IIf(.Item("KillLinks") <> 0, "是", "否") & ")", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "设置") = MsgBoxResult.Yes, -1, 0)
+            If d.Update("P01", "MainPage='" & Replace(MainPage, "'", "''") & "',SaveSite='" & SaveSite & "',KillLinks=" & KillLinks, Filter, myPass.ServiceStr("１改用户设置")) Then
+                MsgBox("设置已保存。", MsgBoxStyle.Information, "设置")
+            Else
+                MsgBox(d.ErrMsg, MsgBoxStyle.Exclamation, "设置")
+            End If
+        End With
+    End Sub
+
+    '使用帮助、意见与建议：用系统的浏览器打开主页下的页面
+    Private Sub 使用帮助HToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 使用帮助HToolStripMenuItem.Click, ToolStripMenuItem5.Click, 意见和建议ToolStripMenuItem.Click
+        Try
+            Process.Start("http://www.bramenix.example/urmark/" & IIf(sender Is 使用帮助HToolStripMenuItem, "help.htm", "feedback.htm"))
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "URMark")
+        End Try
+    End Sub
+
+    '信息泡泡：用户、状态、已用的网络收藏和容量，付费用户的到期时间
+    Private Sub ToolStripMenuItem6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem6.Click
+        Dim Info As String = "用户：" & UDate.UN & vbCrLf & "状态：" & UDate.UState & vbCrLf & _
+            "网络收藏：" & UDate.mySet.Tables("F01").Select("FrameID like 'N%'").Length & "/" & UDate.MaxFileNum
+        If UDate.UState = "PayUser" Then Info = Info & vbCrLf & "到期：" & UDate.CloseTime.ToShortDateString
+        NotifyIcon1.ShowBalloonTip(5000, "URMark", Info, ToolTipIcon.Info)
+    End Sub
 
 End Class
