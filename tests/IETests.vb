@@ -37,6 +37,10 @@ Public Class IETests
         Assert.Contains("URL=http://inner.example/", File.ReadAllLines(Path.Combine(Fav, "Work", "inner.url")))
         f.MenuItem15.PerformClick()
         Assert.Empty(Directory.GetFileSystemEntries(Fav))
+        'the tray's network favourites: frame N by FrameID
+        f.网络收藏夹ToolStripMenuItem.PerformClick()
+        Assert.True(File.Exists(Path.Combine(Fav, "inner.url")))
+        Assert.False(File.Exists(Path.Combine(Fav, "root.url")))
         f.Dispose()
     End Sub
 

@@ -299,8 +299,8 @@ Partial Public Class MainForm
         If myNode IsNot Nothing Then ToolStripStatusLabel1.Text = myNode.FullPath
     End Sub
 
-    '右键菜单按框架的权限(S01)启用
-    Private Sub TreeView1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeView1.MouseUp
+    '右键菜单按框架的权限(S01)启用；Mono 在按下右键时就弹出菜单，所以弹出时也做一次
+    Private Sub TreeView1_MouseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles TreeView1.MouseUp, ContextMenu1.Popup
         Dim Frame As DataRow = FrameRow(TreeView1.SelectedNode?.Tag)
         M1_add.Enabled = Frame IsNot Nothing AndAlso Frame("Addable")
         M1_Rename.Enabled = M1_add.Enabled
@@ -308,7 +308,7 @@ Partial Public Class MainForm
         CheckR()
     End Sub
 
-    Private Sub ListView1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseUp
+    Private Sub ListView1_MouseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.MouseUp, ContextMenu2.Popup
         Dim Frame As DataRow = FrameRow(ListView1.Tag)
         Dim Selected As Boolean = ListView1.SelectedItems.Count > 0
         M2_Add.Enabled = Frame IsNot Nothing AndAlso Frame("Addable")
