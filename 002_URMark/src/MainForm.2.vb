@@ -221,7 +221,7 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' Lists the rows of the selected frame (or folder) in ListView1: ListView1.Tag holds the frame,
+    ''' Lists the rows of the selected frame in ListView1: ListView1.Tag holds the frame,
     ''' each item's Tag its FID. The IE frame lists the rows linked to the IE favourites set in use.
     ''' </summary>
     Friend Sub TVSelect()
@@ -229,7 +229,7 @@ Partial Public Class MainForm
         ListView1.Tag = TreeView1.SelectedNode.Tag
         ListView1.Items.Clear()
         Dim Filter As String = "FrameID='" & ListView1.Tag & "'"
-        If UDate.mySet.Tables("S01").Select("FrameName='" & Strings.Left(ListView1.Tag, 1) & "'")(0)("FState").ToString = "IE" Then
+        If FrameRow(ListView1.Tag)("FState").ToString = "IE" Then
             Filter = "Type='F' and " & FIDIE & "<>''"
         End If
         For Each r As DataRow In UDate.mySet.Tables("F01").Select(Filter)
@@ -256,7 +256,7 @@ Partial Public Class MainForm
     ''' its capacity: maxLocalFileNum for the local store, MaxFileNum for the network.
     ''' </summary>
     Private Function CheckFileNum(ByVal Frame As String, ByVal AddNum As Integer) As Boolean
-        Dim FState As String = UDate.mySet.Tables("S01").Select("FrameName='" & Frame & "'")(0)("FState").ToString
+        Dim FState As String = FrameRow(Frame)("FState").ToString
         Dim n As Integer = AddNum
         For Each r As DataRow In UDate.mySet.Tables("S01").Select("FState='" & FState & "'")
             n += UDate.mySet.Tables("F01").Select("substring(FrameID,1,1)='" & r("FrameName") & "'").Length
@@ -271,7 +271,7 @@ Partial Public Class MainForm
     ''' server under the user's UID), and when AddToSet also into UDate.mySet.
     ''' </summary>
     Private Function SaveRowToBase(ByVal myRow As DataRow, ByVal AddToSet As Boolean) As ReturnStr
-        Dim Frame As DataRow = UDate.mySet.Tables("S01").Select("FrameName='" & Strings.Left(myRow("FrameID"), 1) & "'")(0)
+        Dim Frame As DataRow = FrameRow(myRow("FrameID"))
         myRow("FID") = Frame("FrameName") & Format(Now, "yyMMddHHmmssfff") & myPass.GetXStr(4)
         Dim Cows As String = "FID,FName,FUrl,FUrlMain,FIconF,FIconID,FWPath,FRemark,Type,FrameID,FIDIE1,FIDIE2,FIDIE3"
         Dim Values As String = ""
@@ -526,10 +526,10 @@ Partial Public Class MainForm
 
     '信息泡泡：用户、状态、已用的网络收藏和容量，付费用户的到期时间
     Private Sub ToolStripMenuItem6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem6.Click
-        Dim Info As String = "用户：" & UDate.UN & vbCrLf & "状态：" & UDate.UState & vbCrLf & _
+        Dim InfoStr As String = "用户：" & UDate.UN & vbCrLf & "状态：" & UDate.UState & vbCrLf & _
             "网络收藏：" & UDate.mySet.Tables("F01").Select("FrameID like 'N%'").Length & "/" & UDate.MaxFileNum
-        If UDate.UState = "PayUser" Then Info = Info & vbCrLf & "到期：" & UDate.CloseTime.ToShortDateString
-        NotifyIcon1.ShowBalloonTip(5000, "URMark", Info, ToolTipIcon.Info)
+        If UDate.UState = "PayUser" Then InfoStr = InfoStr & vbCrLf & "到期：" & UDate.CloseTime.ToShortDateString
+        NotifyIcon1.ShowBalloonTip(5000, "URMark", InfoStr, ToolTipIcon.Info)
     End Sub
 
 End Class
