@@ -49,7 +49,7 @@ Public Class Login
         UDate.maxLocalFileNum = UDate.MaxFileNum * UDate.LocalFN
         '本机的 P01 记下在这里登录过的用户
         If a.GetInt("P01", "Count(*)", "UID='" & Replace(UDate.UN, "'", "''") & "'", UDate.myConStr) = 0 Then
-            a.Insert("P01", "UID,UPass,UName,MaxFileNum", "'" & Replace(UDate.UN, "'", "''") & "','" & ds.Tables("P01").Rows(0)("UPass") & "','" & _
+            a.Insert("P01", "UID,UPass,UName,MaxFileNum", "'" & Replace(UDate.UN, "'", "''") & "','" & Replace(ds.Tables("P01").Rows(0)("UPass").ToString, "'", "''") & "','" & _
                 Replace(ds.Tables("P01").Rows(0)("UName").ToString, "'", "''") & "'," & UDate.LocalFN, UDate.myConStr)
         End If
         If UDate.mySet.Tables.Contains("F01") Then UDate.mySet.Tables.Remove("F01")
