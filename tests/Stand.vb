@@ -60,12 +60,17 @@ Public Class Stand
         Return FID
     End Function
 
-    'Signs UID in through Login and shows MainForm, as Sub Main does.
-    Public Shared Function Open(ByVal UID As String) As URMark.MainForm
+    'Signs UID in with Pass through Login, as its 登录 button does.
+    Public Shared Function SignIn(ByVal UID As String, ByVal Pass As String) As Boolean
         Dim l As New URMark.Login
         l.ComboBox1.Text = UID
-        l.TextBox6.Text = "secret1"
-        Assert.True(l.SignIn())
+        l.TextBox6.Text = Pass
+        Return l.SignIn()
+    End Function
+
+    'Signs UID in and shows MainForm, as Sub Main does.
+    Public Shared Function Open(ByVal UID As String) As URMark.MainForm
+        Assert.True(SignIn(UID, "secret1"))
         Dim f As New URMark.MainForm
         f.Show()
         Return f

@@ -25,11 +25,8 @@ Public Class StartTests
     Public Sub SignInRefusesAWrongPasswordAndAnUnknownUser()
         Dim UID As String = Stand.User()
         For Each Name As String In {UID, "nobody"}
-            Dim l As New Login
-            l.ComboBox1.Text = Name
-            l.TextBox6.Text = "wrong12"
             Stand.Answer(DialogResult.OK)
-            Assert.False(l.SignIn())
+            Assert.False(Stand.SignIn(Name, "wrong12"))
             Assert.Equal({"用户名或密码错误！"}, Stand.Said)
         Next
     End Sub

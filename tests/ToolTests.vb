@@ -5,13 +5,6 @@ Imports Xunit
 Public Class ToolTests
     Private ReadOnly myPass As New Password
 
-    Private Function SignIn(ByVal UID As String, ByVal Pass As String) As Boolean
-        Dim l As New Login
-        l.ComboBox1.Text = UID
-        l.TextBox6.Text = Pass
-        Return l.SignIn()
-    End Function
-
     <Fact>
     Public Sub PasswordChangeSignsInWithTheNewPasswordAndRefusesATooShortOne()
         Dim UID As String = Stand.User()
@@ -23,10 +16,10 @@ Public Class ToolTests
         Stand.Answer(DialogResult.OK, Stand.Type("newpass1"), Stand.Type("newpass1"))
         f.密码修改ToolStripMenuItem.PerformClick()
         Assert.Equal({"密码修改成功！"}, Stand.Said)
-        Assert.True(SignIn(UID, "newpass1"))
+        Assert.True(Stand.SignIn(UID, "newpass1"))
         Assert.Equal(myPass.DesIn("newpass1", myPass.PassOut(UDate.myKey)), New DataBase("Access").GetStr("P01", "UPass", "UID='" & UID & "'", UDate.myConStr))
         Stand.Answer(DialogResult.OK)
-        Assert.False(SignIn(UID, "secret1"))
+        Assert.False(Stand.SignIn(UID, "secret1"))
         f.Dispose()
     End Sub
 
