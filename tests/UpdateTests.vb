@@ -38,8 +38,8 @@ Public Class UpdateTests
             "File1=http://www.updates.example/urmark/files/update/a.txt" & vbCrLf & "FileName1=a.txt" & vbCrLf &
             "File2=http://www.updates.example/urmark/files/update/b.dat" & vbCrLf & "FileName2=b.dat" & vbCrLf)
         Assert.True(u.WaitForExit(60000))
-        Assert.Equal("one", File.ReadAllText(Path.Combine(p, "A.TXT")))
-        Assert.Equal("two", File.ReadAllText(Path.Combine(p, "B.DAT")))
+        Assert.Equal("one", File.ReadAllText(Path.Combine(p, "a.txt")))
+        Assert.Equal("two", File.ReadAllText(Path.Combine(p, "b.dat")))
         Assert.True(File.Exists(Path.Combine(p, "started")))
     End Sub
 
@@ -49,26 +49,43 @@ Public Class UpdateTests
         File.WriteAllText(Path.Combine(UpdateDir, "a.txt"), "one")
         Dim u As Process = Run(p, "Ver=20070101" & vbCrLf & "FileNumber=1" & vbCrLf &
             "File1=http://www.updates.example/urmark/files/update/a.txt" & vbCrLf & "FileName1=..\..\a.txt" & vbCrLf)
-        'the refusal is a MsgBox in update.exe's window: wait until the manifest is in, then look
+        'the refusal is a MsgBox in update.exe's window, shown once the manifest is in
+        Stops(u, Path.Combine(p, "update.ini"))
+        Assert.Empty(Directory.GetFiles(Path.Combine(p, "update")))
+        Assert.False(File.Exists(Path.Combine(Stand.Dir, "a.txt")))
+        Assert.False(File.Exists(Path.Combine(p, "started")))
+    End Sub
+
+    <Fact>
+    Public Sub UpdateKeepsTheProgramFileWhenItsDownloadFails()
+        Dim p As String = Program()
+        File.WriteAllText(Path.Combine(p, "a.txt"), "old")
+        Dim u As Process = Run(p, "Ver=20070101" & vbCrLf & "FileNumber=1" & vbCrLf &
+            "File1=http://www.updates.example/urmark/files/update/missing.txt" & vbCrLf & "FileName1=a.txt" & vbCrLf)
+        'the failure is a MsgBox in update.exe's window, shown once the download has ended
+        Stops(u, Path.Combine(p, "update", "a.txt"))
+        Assert.Equal("old", File.ReadAllText(Path.Combine(p, "a.txt")))
+        Assert.False(File.Exists(Path.Combine(p, "started")))
+    End Sub
+
+    'Waits until update.exe has written f, then a little more: it must still be showing its message.
+    Private Shared Sub Stops(ByVal u As Process, ByVal f As String)
         For n As Integer = 1 To 100
-            If File.Exists(Path.Combine(p, "update.ini")) Then Exit For
+            If File.Exists(f) Then Exit For
             Threading.Thread.Sleep(100)
         Next
         Threading.Thread.Sleep(3000)
         Assert.False(u.HasExited)
         u.Kill()
-        Assert.Empty(Directory.GetFiles(Path.Combine(p, "update")))
-        Assert.False(File.Exists(Path.Combine(Stand.Dir, "A.TXT")))
-        Assert.False(File.Exists(Path.Combine(p, "started")))
     End Sub
 
-    'GetFileStr: the value after "name=", upper-cased; "" when no line starts with the name.
+    'GetFileStr: the value after "name=" (the name in any case); "" when no line starts with the name.
     <Fact>
     Public Sub GetFileStrReadsAValueByName()
         Dim f As String = Path.Combine(Stand.Dir, "manifest.txt")
         File.WriteAllText(f, "Ver=1" & vbCrLf & " FileName1=a.txt " & vbCrLf)
         Dim form As New update.Form1
-        Assert.Equal("A.TXT", form.GetFileStr(f, "FileName1"))
+        Assert.Equal("a.txt", form.GetFileStr(f, "FileName1"))
         Assert.Equal("", form.GetFileStr(f, "FileName2"))
     End Sub
 

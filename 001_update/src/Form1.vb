@@ -23,10 +23,11 @@ Public Class Form1
             If fi.Exists = True Then fi.Delete()
             Exit Sub
         End Try
+        fi.Refresh()
 
         Dim Ver As Integer = Val(GetFileStr(UpdateIni, "Ver"))
         FileNumber = Val(GetFileStr(UpdateIni, "FileNumber"))
-        If Ver + FileNumber = 0 Then Exit Sub
+        If FileNumber = 0 OrElse Ver <= SVer Then Exit Sub
         For i As Integer = 1 To FileNumber
             URI(i) = New Uri(GetFileStr(UpdateIni, "File" & i))
             Files(i) = GetFileStr(UpdateIni, "FileName" & i)
@@ -64,8 +65,8 @@ Public Class Form1
         Dim NewStr As String
 
         While sr.Peek <> -1
-            NewStr = Trim(UCase(sr.ReadLine))
-            If Microsoft.VisualBasic.Left(NewStr, Len(findstr)) = UCase(findstr) Then
+            NewStr = Trim(sr.ReadLine)
+            If UCase(Microsoft.VisualBasic.Left(NewStr, Len(findstr))) = UCase(findstr) Then
                 sr.Close()
                 Return Microsoft.VisualBasic.Right(NewStr, Len(NewStr) - Len(findstr) - 1)
             End If
@@ -75,6 +76,10 @@ Public Class Form1
     End Function
 
     Private Sub WebClient1_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles WebClient1.DownloadFileCompleted
+        If e.Error IsNot Nothing Then
+            MsgBox(e.Error.Message & "  ,服务器连接失败网络未连接")
+            Exit Sub
+        End If
         Down += 1
         If Down > FileNumber Then
             For a As Integer = 1 To FileNumber
@@ -84,12 +89,16 @@ Public Class Form1
                     Try
                         NFile.Delete()
                     Catch ex As Exception
+                        MessageBox.Show(ex.Message)
+                        Exit Sub
                     End Try
                 End If
 
                 Try
                     TFile.MoveTo(NFile.ToString)
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message)
+                    Exit Sub
                 End Try
             Next
             Label1.Text = "成功！"
