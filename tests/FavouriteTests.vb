@@ -24,6 +24,10 @@ Public Class FavouriteTests
             f.M2_Perpaty.PerformClick()
             Dim i As Info = Application.OpenForms.OfType(Of Info).Single
             Assert.Equal("http://" & i.Text_FName.Text & ".example/", i.Text_FUrl.Text)
+            'an empty name is refused, and the window stays open with the edits
+            i.Text_FName.Text = ""
+            i.Button_Enter.PerformClick()
+            Assert.False(i.IsDisposed)
             i.Text_FName.Text = "renamed" & Item.Item2
             i.Button_Enter.PerformClick()
             Assert.True(i.IsDisposed)
@@ -31,6 +35,16 @@ Public Class FavouriteTests
         Next
         Assert.Equal("renamed" & Net, NetName(Net))
         Assert.Equal(1, LocCount("FID='" & Loc & "' and FName='renamed" & Loc & "'"))
+        'with the local database out of reach the rename is not kept, not even in the cache
+        Dim ConStr As String = UDate.myConStr
+        UDate.myConStr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & IO.Path.Combine(Stand.Dir, "gone", "URMark.mdb")
+        Stand.Pick(f, f.TreeView1.Nodes(0).Nodes(0), Loc)
+        f.M2_Perpaty.PerformClick()
+        Dim Lost As Info = Application.OpenForms.OfType(Of Info).Single
+        Lost.Text_FName.Text = "lost"
+        Lost.Button_Enter.PerformClick()
+        UDate.myConStr = ConStr
+        Assert.Equal("renamed" & Loc, UDate.mySet.Tables("F01").Select("FID='" & Loc & "'")(0)("FName"))
         f.Dispose()
     End Sub
 

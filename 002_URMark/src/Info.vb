@@ -3,7 +3,7 @@ Public Class Info
     Private myPass As New Password '实例一个密码类
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Enter.Click
         EditSave() '执行保存过程
-        Me.Dispose()
+        If Button_Use.Enabled = False Then Me.Dispose() '保存成功才关闭，填写有误时留下窗口和修改
     End Sub
     Private Function CheckStr(ByVal mystr As String) As Boolean
         '检查文件名称/URL是否存在有非法字符
@@ -81,6 +81,7 @@ Public Class Info
                     URMark.SubMain.UDate.myConStr) = False Then
                     MsgboxPop(myData.ErrMsg)
                     Me.Dispose()
+                    Exit Sub
                 End If
             ElseIf tempState = "Net" Then
                 If myDataNet.Update("F01", "FName='" & Text_FName.Text & "' , FUrl='" & Text_FUrl.Text & "' , FRemark='" & Text_FRemark.Text & "'", "FID='" & Me.Tag & "'", _
