@@ -27,9 +27,12 @@ Public Class IETests
     <Fact>
     Public Sub SwitchingSetsWritesTheSetsFoldersAndUrlFiles()
         Dim Inner As String = Nothing, Root As String = Nothing
+        'a favourite at the top of the set that has the name of one in Work: both are written
+        Stand.Add("L", "inner", "I")
         Dim f As MainForm = Open(Inner, Root)
         File.WriteAllText(Path.Combine(Fav, "stale.url"), "")
         f.MenuItem14.PerformClick()
+        Assert.True(File.Exists(Path.Combine(Fav, "inner.url")))
         'other tests' local favourites may stand in the work set too
         Assert.Contains(Path.Combine(Fav, "root.url"), Directory.GetFiles(Fav))
         Assert.DoesNotContain(Path.Combine(Fav, "stale.url"), Directory.GetFiles(Fav))

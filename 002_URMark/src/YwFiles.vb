@@ -24,7 +24,7 @@ Public Class YwFiles
         Next
         For Each tmpRow As DataRow In WriteRows
             If tmpRow("Type") = "F" Then
-                If thispath.GetFiles(tmpRow("FName") & ".url").Length = 0 Then
+                If Not System.IO.File.Exists(myPaths & "\" & GetMyPath(WriteRows, tmpRow(FrameStr), FrameStr) & CheckChar(tmpRow("FName").ToString) & ".url") Then
                     Row2Path(tmpRow, myPaths & "\" & GetMyPath(WriteRows, tmpRow(FrameStr), FrameStr))
                     myshow += 1
                 End If
