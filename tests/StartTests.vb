@@ -29,6 +29,13 @@ Public Class StartTests
             Assert.False(Stand.SignIn(Name, "wrong12"))
             Assert.Equal({"用户名或密码错误！"}, Stand.Said)
         Next
+        'the service out of reach: the message tells of the failure
+        Dim Url As String = URMark.My.Settings.URMark_bramenix_com_Service
+        URMark.My.Settings("URMark_bramenix_com_Service") = "http://127.0.0.1:1/urmark/Service.asmx"
+        Stand.Answer(DialogResult.OK)
+        Assert.False(Stand.SignIn(UID, "secret1"))
+        URMark.My.Settings("URMark_bramenix_com_Service") = Url
+        Assert.StartsWith("数据更新失败", Stand.Said.Single)
     End Sub
 
     Private Function Register(ByVal UID As String) As Register

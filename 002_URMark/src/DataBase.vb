@@ -98,7 +98,7 @@ Public Class DataBase
                     End If
                 Catch E As Exception
                     ErrMsg = E.Message
-                    MsgBox("数据更新成功，请重新启动。" & TableName, , "数据更新")
+                    MsgBox("数据更新失败，请稍候再试！" & TableName & vbCrLf & E.Message, , "数据更新")
                     Return False
                 End Try
                 Fill = True
@@ -116,9 +116,11 @@ Public Class DataBase
                         accessConn.Open()
                     End If
                     accessDap.Fill(mySet, TableName)
+                    accessConn.Close()
                     ErrMsg = ""
                     Fill = True
                 Catch err As Exception
+                    accessConn.Close()
                     ErrMsg = "错误信息：" & err.Message
                     Fill = False
                 End Try
