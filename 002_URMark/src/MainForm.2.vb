@@ -65,9 +65,9 @@ Partial Public Class MainForm
                     For Each myItem In ListView1.SelectedItems
                         If UDate.mySet.Tables("F01").Select("FID='" & myItem.Tag & "'").Length > 0 Then
                             Dim myr As DataRow = UDate.mySet.Tables("F01").Select("FID='" & myItem.Tag & "'")(0)
-                            ' A True result leaves the whole method, so AcceptChanges, the refresh
-                            ' and CheckR are skipped for items already moved.
-                            If CheckFileNum("L", 0) Then Exit Sub
+                            ' A True result stops the loop; the items already moved are still
+                            ' accepted and the view refreshed below.
+                            If CheckFileNum("L", 0) Then Exit For
                             Dim newRow As DataRow = UDate.mySet.Tables("F01").NewRow
                             Dim MyReturnStr As New ReturnStr
                             newRow("FName") = myr("FName").ToString
