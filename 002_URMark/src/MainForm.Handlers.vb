@@ -9,10 +9,6 @@ Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
     Dim FIDIE As String = "FIDIE1"
     Dim myPass As New Password
-#Region " Windows 窗体设计器生成的代码 "
-
-
-#End Region
     ''' <summary>
     ''' Deletes the selected favourites according to where the selected frame is stored, then
     ''' refreshes the tree view.
