@@ -1,7 +1,7 @@
 #Region "使用命名空间"
 Imports System
 Imports System.Data.SqlClient
-Imports System.Data.oledb
+Imports System.Data.OleDb
 #End Region
 
 Public Class DataBase
@@ -31,11 +31,7 @@ Public Class DataBase
                 MsgBox("Open")
             Case "Access"
                 Dim accessConn As New OleDb.OleDbConnection '申明连接对象
-                Dim accessComm As New OleDb.OleDbCommand '申明命令对象
-                Dim accessDap As New OleDb.OleDbDataAdapter '申明数据适配器
                 accessConn.ConnectionString = Connstr
-                accessComm.Connection = accessConn
-                accessDap.SelectCommand = accessComm
                 Try
                     '打开数据库连接
                     If accessConn.State = ConnectionState.Closed Then
@@ -43,25 +39,23 @@ Public Class DataBase
                     End If
                 Catch err As Exception
                     ErrMsg = "错误信息：" & err.Message
-                    open = False
+                    Open = False
                     Exit Function
                 End Try
                 ErrMsg = ""
                 accessConn.Close()
-                open = True
+                Open = True
             Case Else
-                open = False
+                Open = False
         End Select
     End Function
 #End Region
     Friend Function GetCheckStr(ByVal myStr As String, ByVal Op As String) As String
         Dim NewStr As String
         Dim myurmark As New bramenix.com.Service
-        Dim tmpa1 As String
-        tmpa1 = myurmark.Requisition(myPass.DesIn("UR" & mypass.GetXStr(5), myPass.PassOut(SubMain.UDate.myKey)))
-        NewStr = myPass.DesOut(tmpa1, MyPass.PassOut(SubMain.UDate.myKey))
+        NewStr = myPass.DesOut(myurmark.Requisition(myPass.DesIn("UR" & myPass.GetXStr(5), myPass.PassOut(SubMain.UDate.myKey))), myPass.PassOut(SubMain.UDate.myKey))
         NewStr = NewStr & Op & SubMain.UDate.UN
-        myStr = myPass.DesIn(NewStr, MyPass.PassOut(SubMain.UDate.myKey))
+        myStr = myPass.DesIn(NewStr, myPass.PassOut(SubMain.UDate.myKey))
         Return myStr
     End Function
 
@@ -81,9 +75,9 @@ Public Class DataBase
             Case "SQL"
                 '定义一个数据集用来存放从服务器传来的数据
                 Dim myurmark As New bramenix.com.Service
-                Dim NewSet As New DataSet
+                Dim NewSet As DataSet
                 Try
-                    NewSet = myurmark.GetTable(myPass.DesIn(SelectStr, MyPass.PassOut(SubMain.UDate.myKey)), Me.GetCheckStr(SelectStr, MyConStr)) '填加一个表到数据集
+                    NewSet = myurmark.GetTable(myPass.DesIn(SelectStr, myPass.PassOut(SubMain.UDate.myKey)), Me.GetCheckStr(SelectStr, MyConStr)) '填加一个表到数据集
                     If NewSet Is Nothing Then
                         ErrMsg = "服务器忙，请稍候再试!"
                         Fill = False
@@ -157,7 +151,7 @@ Public Class DataBase
     ''*****************************************************
     Public Function GetServerTime(ByVal SQLConStr As String) As DateTime
         Dim myurmark As New bramenix.com.Service
-        GetServerTime = myurmark.GetTime(myPass.DesIn("UR" & myPass.GetXStr(5), MyPass.PassOut(SubMain.UDate.myKey)))
+        GetServerTime = myurmark.GetTime(myPass.DesIn("UR" & myPass.GetXStr(5), myPass.PassOut(SubMain.UDate.myKey)))
     End Function
 #End Region
     Public Function Update(ByVal tab As String, ByVal UpString As String, ByVal Filter As String, ByVal MyConStr As String) As Boolean
@@ -166,9 +160,7 @@ Public Class DataBase
                 Try
                     Dim sqlstr As String = "update " & tab & " Set " & UpString & " where " & Filter
                     Dim myurmark As New bramenix.com.Service
-                    Dim myb As Boolean
-                    myB = myURMark.ExecuteNonQuery(myPass.DesIn(sqlstr, MyPass.PassOut(SubMain.UDate.myKey)), GetCheckStr(sqlstr, MyConStr))
-                    If myb = False Then
+                    If myurmark.ExecuteNonQuery(myPass.DesIn(sqlstr, myPass.PassOut(SubMain.UDate.myKey)), GetCheckStr(sqlstr, MyConStr)) = False Then
                         ErrMsg = "更新失败，服务器太忙，请稍候再试！"
                         Update = False
                         Exit Function
@@ -183,10 +175,8 @@ Public Class DataBase
             Case "Access"
                 Dim accessConn As New OleDb.OleDbConnection    '申明连接对象
                 Dim accessComm As New OleDb.OleDbCommand       '申明命令对象
-                Dim accessDap As New OleDb.OleDbDataAdapter    '申明数据适配器
                 accessConn.ConnectionString = MyConStr
                 accessComm.Connection = accessConn
-                accessDap.SelectCommand = accessComm
                 Try
                     '打开数据库连接
                     If accessConn.State = ConnectionState.Closed Then
@@ -196,7 +186,7 @@ Public Class DataBase
                     accessComm.ExecuteNonQuery()
                     accessConn.Close()
                     ErrMsg = ""
-                    update = True
+                    Update = True
                 Catch err As Exception
                     accessConn.Close()
                     ErrMsg = "错误信息：" & err.Message
@@ -204,7 +194,7 @@ Public Class DataBase
                 End Try
             Case Else
                 ErrMsg = "错误信息：数据库初始化错误！"
-                update = False
+                Update = False
         End Select
     End Function
 
@@ -222,15 +212,13 @@ Public Class DataBase
                 Try
                     Dim sqlstr As String = "Delete From " & tab & " where " & Filter
                     Dim myurmark As New bramenix.com.Service
-                    Dim myb As Boolean
-                    myB = myURMark.ExecuteNonQuery(myPass.DesIn(sqlstr, MyPass.PassOut(SubMain.UDate.myKey)), GetCheckStr(sqlstr, MyConStr))
-                    If myb = False Then
+                    If myurmark.ExecuteNonQuery(myPass.DesIn(sqlstr, myPass.PassOut(SubMain.UDate.myKey)), GetCheckStr(sqlstr, MyConStr)) = False Then
                         ErrMsg = "更新失败，服务器太忙，请稍候再试！"
-                        delete = False
+                        Delete = False
                         Exit Function
                     Else
                         ErrMsg = ""
-                        delete = True
+                        Delete = True
                     End If
                 Catch err As Exception
                     ErrMsg = "错误信息：" & err.Message
@@ -239,10 +227,8 @@ Public Class DataBase
             Case "Access"
                 Dim accessConn As New OleDb.OleDbConnection    '申明连接对象
                 Dim accessComm As New OleDb.OleDbCommand       '申明命令对象
-                Dim accessDap As New OleDb.OleDbDataAdapter    '申明数据适配器
                 accessConn.ConnectionString = MyConStr
                 accessComm.Connection = accessConn
-                accessDap.SelectCommand = accessComm
                 Try
                     '打开数据库连接
                     If accessConn.State = ConnectionState.Closed Then
@@ -252,15 +238,15 @@ Public Class DataBase
                     accessComm.ExecuteNonQuery()
                     accessConn.Close()
                     ErrMsg = ""
-                    delete = True
+                    Delete = True
                 Catch err As Exception
                     accessConn.Close()
                     ErrMsg = "错误信息：" & err.Message
-                    delete = False
+                    Delete = False
                 End Try
             Case Else
                 ErrMsg = "数据库初始化错误！"
-                delete = False
+                Delete = False
         End Select
     End Function
 
@@ -270,19 +256,19 @@ Public Class DataBase
     '作  用：取表的中第一个符合条件的记录的一个指定单元的数值
     '        该函数返回一个字符串
     '参  数：@Tab 表名
-    '参  数：@Cow 要查询的缓行列名
+    '参  数：@Col 要查询的缓行列名
     '参  数：@Filter 过滤字符串
     '参  数：@MyConnstr 数据库连接名
     '返回值：字符串
     '日  期：2002/03/06
     '***********************************************
-    Public Function GetStr(ByVal Tab As String, ByVal Cow As String, ByVal Filter As String, ByVal MyConStr As String) As String
+    Public Function GetStr(ByVal Tab As String, ByVal Col As String, ByVal Filter As String, ByVal MyConStr As String) As String
         Select Case BaseType
             Case "SQL"
                 Try
-                    Dim SelectStr As String = "Select " & Cow & " From " & Tab & " where " & Filter
+                    Dim SelectStr As String = "Select " & Col & " From " & Tab & " where " & Filter
                     Dim myurmark As New bramenix.com.Service
-                    Dim myStr As String = myurmark.GetStr(myPass.DesIn(SelectStr, MyPass.PassOut(SubMain.UDate.myKey)), GetCheckStr(SelectStr, MyConStr))
+                    Dim myStr As String = myurmark.GetStr(myPass.DesIn(SelectStr, myPass.PassOut(SubMain.UDate.myKey)), GetCheckStr(SelectStr, MyConStr))
                     ErrMsg = ""
                     Return myStr
                 Catch err As Exception
@@ -292,21 +278,17 @@ Public Class DataBase
             Case "Access"
                 Dim accessConn As New OleDb.OleDbConnection    '申明连接对象
                 Dim accessComm As New OleDb.OleDbCommand       '申明命令对象
-                Dim accessDap As New OleDb.OleDbDataAdapter    '申明数据适配器
                 accessConn.ConnectionString = MyConStr
                 accessComm.Connection = accessConn
-                accessDap.SelectCommand = accessComm
                 Try
                     '打开数据库连接
                     If accessConn.State = ConnectionState.Closed Then
                         accessConn.Open()
                     End If
-                    Dim myStr As String
-                    accessComm.CommandText = "Select " & Cow & " From " & Tab & " where " & Filter
-                    myStr = CStr(accessComm.ExecuteScalar())
+                    accessComm.CommandText = "Select " & Col & " From " & Tab & " where " & Filter
+                    GetStr = CStr(accessComm.ExecuteScalar())
                     accessConn.Close()
                     ErrMsg = ""
-                    GetStr = myStr
                 Catch err As Exception
                     accessConn.Close()
                     ErrMsg = "错误信息：" & err.Message
@@ -324,19 +306,19 @@ Public Class DataBase
     '作  用：取表的中第一个符合条件的记录的一个指定单元的数值
     '        该函数返回一个整数
     '参  数：@Tab 表名
-    '参  数：@Cow 要查询的缓行列名
+    '参  数：@Col 要查询的缓行列名
     '参  数：@Filter 过滤字符串
     '参  数：@MyConnstr 数据库连接名
     '返回值：整数
     '日  期：2002/03/06
     '***********************************************
-    Public Function GetInt(ByVal Tab As String, ByVal Cow As String, ByVal Filter As String, ByVal MyConStr As String) As Integer
+    Public Function GetInt(ByVal Tab As String, ByVal Col As String, ByVal Filter As String, ByVal MyConStr As String) As Integer
         Select Case BaseType
             Case "SQL"
                 Try
-                    Dim SelectStr As String = "Select " & Cow & " From " & Tab & " where " & Filter
+                    Dim SelectStr As String = "Select " & Col & " From " & Tab & " where " & Filter
                     Dim myurmark As New bramenix.com.Service
-                    Dim myInt As Integer = myurmark.GetIni(myPass.DesIn(SelectStr, MyPass.PassOut(SubMain.UDate.myKey)), GetCheckStr(SelectStr, MyConStr))
+                    Dim myInt As Integer = myurmark.GetIni(myPass.DesIn(SelectStr, myPass.PassOut(SubMain.UDate.myKey)), GetCheckStr(SelectStr, MyConStr))
                     ErrMsg = ""
                     Return myInt
                 Catch err As Exception
@@ -346,21 +328,17 @@ Public Class DataBase
             Case "Access"
                 Dim accessConn As New OleDb.OleDbConnection    '申明连接对象
                 Dim accessComm As New OleDb.OleDbCommand       '申明命令对象
-                Dim accessDap As New OleDb.OleDbDataAdapter    '申明数据适配器
                 accessConn.ConnectionString = MyConStr
                 accessComm.Connection = accessConn
-                accessDap.SelectCommand = accessComm
                 Try
                     '打开数据库连接
                     If accessConn.State = ConnectionState.Closed Then
                         accessConn.Open()
                     End If
-                    Dim myInt As Integer
-                    accessComm.CommandText = "Select " & Cow & " From " & Tab & " where " & Filter
-                    myInt = CInt(accessComm.ExecuteScalar())
+                    accessComm.CommandText = "Select " & Col & " From " & Tab & " where " & Filter
+                    GetInt = CInt(accessComm.ExecuteScalar())
                     accessConn.Close()
                     ErrMsg = ""
-                    GetInt = myInt
                 Catch err As Exception
                     accessConn.Close()
                     ErrMsg = "错误信息：" & err.Message
@@ -376,11 +354,8 @@ Public Class DataBase
         Select Case BaseType
             Case "SQL"
                 Try
-                    Dim sqlstr As String = CommandText
                     Dim myurmark As New bramenix.com.Service
-                    Dim myb As Boolean
-                    myB = myURMark.ExecuteNonQuery(myPass.DesIn(sqlstr, MyPass.PassOut(SubMain.UDate.myKey)), GetCheckStr(sqlstr, MyConStr))
-                    If myb = False Then
+                    If myurmark.ExecuteNonQuery(myPass.DesIn(CommandText, myPass.PassOut(SubMain.UDate.myKey)), GetCheckStr(CommandText, MyConStr)) = False Then
                         ErrMsg = "更新失败，服务器太忙，请稍候再试！"
                         Return New ReturnStr(False, "错误信息：" & ErrMsg)
                     Else
@@ -394,10 +369,8 @@ Public Class DataBase
             Case "Access"
                 Dim accessConn As New OleDb.OleDbConnection    '申明连接对象
                 Dim accessComm As New OleDb.OleDbCommand       '申明命令对象
-                Dim accessDap As New OleDb.OleDbDataAdapter    '申明数据适配器
                 accessConn.ConnectionString = MyConStr
                 accessComm.Connection = accessConn
-                accessDap.SelectCommand = accessComm
                 Try
                     '打开数据库连接
                     If accessConn.State = ConnectionState.Closed Then
@@ -418,12 +391,12 @@ Public Class DataBase
     End Function
 
 #Region "插入一条记录"
-    Public Function Insert(ByVal Tab As String, ByVal Cows As String, ByVal Values As String, ByVal MyConStr As String) As Boolean
+    Public Function Insert(ByVal Tab As String, ByVal Cols As String, ByVal Values As String, ByVal MyConStr As String) As Boolean
         '************************************************************
         ' 过程名：Insert
         ' 作  用：插入一条数据
         ' 参  数：tab: 被操作的表名字
-        '         Cows: 被操作的列名数组
+        '         Cols: 被操作的列名数组
         '         values: 要插入的数值数组,必须与字段名对应
         ' 返回值：True/False
         ' 日  期：2002/03/06
@@ -431,47 +404,43 @@ Public Class DataBase
         Select Case BaseType
             Case "SQL"
                 Try
-                    Dim sqlstr As String = "insert into " & Tab & " (" & Cows & " ) values (" & Values & ")"
+                    Dim sqlstr As String = "insert into " & Tab & " (" & Cols & " ) values (" & Values & ")"
                     Dim myurmark As New bramenix.com.Service
-                    Dim myb As Boolean
-                    myB = myURMark.ExecuteNonQuery(myPass.DesIn(sqlstr, MyPass.PassOut(SubMain.UDate.myKey)), GetCheckStr(sqlstr, MyConStr))
-                    If myb = False Then
+                    If myurmark.ExecuteNonQuery(myPass.DesIn(sqlstr, myPass.PassOut(SubMain.UDate.myKey)), GetCheckStr(sqlstr, MyConStr)) = False Then
                         ErrMsg = "更新失败，服务器太忙，请稍候再试！"
-                        insert = False
+                        Insert = False
                     Else
                         ErrMsg = ""
-                        insert = True
+                        Insert = True
                     End If
                 Catch err As Exception
                     ErrMsg = "错误信息：" & err.Message
-                    insert = False
+                    Insert = False
                 End Try
 
             Case "Access"
                 Dim accessConn As New OleDb.OleDbConnection    '申明连接对象
                 Dim accessComm As New OleDb.OleDbCommand       '申明命令对象
-                Dim accessDap As New OleDb.OleDbDataAdapter    '申明数据适配器
                 accessConn.ConnectionString = MyConStr
                 accessComm.Connection = accessConn
-                accessDap.SelectCommand = accessComm
                 Try
                     '打开数据库连接
                     If accessConn.State = ConnectionState.Closed Then
                         accessConn.Open()
                     End If
-                    accessComm.CommandText = "insert into " & Tab & " (" & Cows & " ) values (" & Values & ")"
+                    accessComm.CommandText = "insert into " & Tab & " (" & Cols & " ) values (" & Values & ")"
                     accessComm.ExecuteNonQuery()
                     accessConn.Close()
                     ErrMsg = ""
-                    insert = True
+                    Insert = True
                 Catch err As Exception
                     accessConn.Close()
                     ErrMsg = "错误信息：" & err.Message
-                    insert = False
+                    Insert = False
                 End Try
             Case Else
                 ErrMsg = "数据库初始化错误！"
-                insert = False
+                Insert = False
         End Select
     End Function
 #End Region

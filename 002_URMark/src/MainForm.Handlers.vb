@@ -269,17 +269,17 @@ Partial Public Class MainForm
     Private Function SaveRowToBase(ByVal myRow As DataRow, ByVal AddToSet As Boolean) As ReturnStr
         Dim Frame As DataRow = FrameRow(myRow("FrameID"))
         myRow("FID") = Frame("FrameName") & Format(Now, "yyMMddHHmmssfff") & myPass.GetXStr(4)
-        Dim Cows As String = "FID,FName,FUrl,FUrlMain,FIconF,FIconID,FWPath,FRemark,Type,FrameID,FIDIE1,FIDIE2,FIDIE3"
+        Dim Cols As String = "FID,FName,FUrl,FUrlMain,FIconF,FIconID,FWPath,FRemark,Type,FrameID,FIDIE1,FIDIE2,FIDIE3"
         Dim Values As String = ""
-        For Each Cow As String In Cows.Split(","c)
-            Values = Values & ",'" & Replace(myRow(Cow).ToString, "'", "''") & "'"
+        For Each Col As String In Cols.Split(","c)
+            Values = Values & ",'" & Replace(myRow(Col).ToString, "'", "''") & "'"
         Next
         Dim MyReturnStr As ReturnStr
         If Frame("FState").ToString = "Net" Then
-            MyReturnStr = New DataBase("SQL").ExecuteNonQuery("insert into " & Frame("Tab") & " (UID," & Cows & ") values ('" & _
+            MyReturnStr = New DataBase("SQL").ExecuteNonQuery("insert into " & Frame("Tab") & " (UID," & Cols & ") values ('" & _
                 Replace(UDate.UN, "'", "''") & "'" & Values & ")", myPass.ServiceStr("１加文件数据"))
         Else
-            MyReturnStr = New DataBase("Access").ExecuteNonQuery("insert into " & Frame("Tab") & " (" & Cows & ") values (" & Mid(Values, 2) & ")", UDate.myConStr)
+            MyReturnStr = New DataBase("Access").ExecuteNonQuery("insert into " & Frame("Tab") & " (" & Cols & ") values (" & Mid(Values, 2) & ")", UDate.myConStr)
         End If
         If MyReturnStr.Result And AddToSet Then UDate.mySet.Tables("F01").Rows.Add(myRow)
         Return MyReturnStr
