@@ -180,10 +180,9 @@ Public Class Password
             End If
 
         Next
-        Return "True"
+        Return True
     End Function
 
-#Region " IDisposable Support "
     Private disposedValue As Boolean = False        ' 检测冗余的调用
 
     ' IDisposable
@@ -206,8 +205,6 @@ Public Class Password
         Dispose(True)
         GC.SuppressFinalize(Me)
     End Sub
-#End Region
-
 #End Region
 
 End Class

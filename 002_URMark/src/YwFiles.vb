@@ -12,8 +12,7 @@ Public Class YwFiles
                     thispath.Create()
                 End If
                 Try
-                    Dim ff As Boolean = thispath.GetDirectories(Left(GetMyPath(WriteRows, tmpRow(FrameStr).ToString, FrameStr), Len(GetMyPath(WriteRows, tmpRow(FrameStr).ToString, FrameStr)) - 1)).Length = 0
-                    If ff Then
+                    If thispath.GetDirectories(Left(GetMyPath(WriteRows, tmpRow(FrameStr).ToString, FrameStr), Len(GetMyPath(WriteRows, tmpRow(FrameStr).ToString, FrameStr)) - 1)).Length = 0 Then
                         thispath.CreateSubdirectory(GetMyPath(WriteRows, tmpRow(FrameStr).ToString, FrameStr)) 'D目录
                         myshow += 1
                     End If
@@ -65,9 +64,9 @@ Public Class YwFiles
     Friend Function GetMyPath(ByVal PathRow() As DataRow, ByVal myFrameID As String, ByVal Frame As String) As String
         Dim myReturn As String = ""
         For i As Integer = 1 To Int((Len(myFrameID) - 1) / 3)
-            For Each kkp As DataRow In PathRow
-                If kkp("Type").ToString = "D" And kkp(Frame).ToString = Left(myFrameID, Len(myFrameID) - 3 * (i - 1)) Then
-                    myReturn = kkp("FName").ToString & "\" & myReturn
+            For Each DirRow As DataRow In PathRow
+                If DirRow("Type").ToString = "D" And DirRow(Frame).ToString = Left(myFrameID, Len(myFrameID) - 3 * (i - 1)) Then
+                    myReturn = DirRow("FName").ToString & "\" & myReturn
                     Exit For
                 End If
             Next
@@ -76,21 +75,19 @@ Public Class YwFiles
     End Function
 
     Friend Sub DelPath(ByVal path1 As String)
-        Dim dif As New System.IO.DirectoryInfo(path1)
+        Dim myDir As New System.IO.DirectoryInfo(path1)
         Try
-            For Each dip As IO.DirectoryInfo In dif.GetDirectories
-                dip.Delete(True)
+            For Each SubDir As IO.DirectoryInfo In myDir.GetDirectories
+                SubDir.Delete(True)
             Next
-            Dim fip As IO.FileInfo
-            For Each fip In dif.GetFiles
-                fip.Delete()
+            For Each myFile As IO.FileInfo In myDir.GetFiles
+                myFile.Delete()
             Next
         Catch ex As Exception
 
         End Try
     End Sub
 
-#Region " IDisposable Support "
     Private disposedValue As Boolean = False        ' 检测冗余的调用
 
     ' IDisposable
@@ -113,8 +110,6 @@ Public Class YwFiles
         Dispose(True)
         GC.SuppressFinalize(Me)
     End Sub
-#End Region
-
 #End Region
 
 End Class
