@@ -1,7 +1,7 @@
 Public Class Info
     Friend FName As String
     Private myPass As New Password '实例一个密码类
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Enter.Click
+    Private Sub Button_Enter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Enter.Click
         EditSave() '执行保存过程
         If Button_Use.Enabled = False Then Me.Dispose() '保存成功才关闭，填写有误时留下窗口和修改
     End Sub
@@ -16,15 +16,15 @@ Public Class Info
         End If
     End Function
 
-    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text_FName.TextChanged
+    Private Sub Text_FName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text_FName.TextChanged
         Button_Use.Enabled = True
     End Sub
 
-    Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text_FUrl.TextChanged
+    Private Sub Text_FUrl_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text_FUrl.TextChanged
         Button_Use.Enabled = True
     End Sub
 
-    Private Sub TextBox3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text_FRemark.TextChanged
+    Private Sub Text_FRemark_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text_FRemark.TextChanged
         Button_Use.Enabled = True
     End Sub
 
@@ -102,7 +102,7 @@ Public Class Info
         End If
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Cancel.Click
+    Private Sub Button_Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Cancel.Click
         Me.Dispose()
     End Sub
     Private Sub MsgboxPop(ByVal MsgStr As String) '弹出对话框

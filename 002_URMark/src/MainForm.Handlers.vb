@@ -15,10 +15,9 @@ Partial Public Class MainForm
     ''' </summary>
     Private Sub DelItems()
         Dim a As New DataBase("Access")
-        Dim ya As YwFiles
+        Dim ya As New YwFiles
         Dim myItem As ListViewItem
         Dim d As New DataBase("SQL")
-        ya = New YwFiles
         ' The table name comes from the selected tree node's frame. The permission and delete mode
         ' below come from the frame named by the first character of ListView1.Tag.
         Dim s As String = UDate.mySet.Tables("S01").Select("FrameName='" & Strings.Left(TreeView1.SelectedNode.Tag, 1) & "'")(0)("Tab").ToString
@@ -65,7 +64,7 @@ Partial Public Class MainForm
                             ' accepted and the view refreshed below.
                             If CheckFileNum("L", 0) Then Exit For
                             Dim newRow As DataRow = UDate.mySet.Tables("F01").NewRow
-                            Dim MyReturnStr As New ReturnStr
+                            Dim MyReturnStr As ReturnStr
                             newRow("FName") = myr("FName").ToString
                             newRow("FUrl") = myr("FUrl").ToString
 
@@ -80,10 +79,9 @@ Partial Public Class MainForm
                             newRow("FRemark") = myr("FRemark").ToString
                             MyReturnStr = SaveRowToBase(newRow, True)
                             If MyReturnStr.Result Then
-                                Dim MyReturnStr1 As New ReturnStr
                                 ' The original is removed only after the copy was saved, so a
                                 ' failed save leaves the item where it was.
-                                MyReturnStr1 = d.ExecuteNonQuery("Delete from " & s & " where FID ='" & Replace(CStr(myItem.Tag), "'", "''") & "'", myPass.ServiceStr("１删文件数据"))
+                                Dim MyReturnStr1 As ReturnStr = d.ExecuteNonQuery("Delete from " & s & " where FID ='" & Replace(CStr(myItem.Tag), "'", "''") & "'", myPass.ServiceStr("１删文件数据"))
                                 If Not MyReturnStr1.Result Then
                                     MsgBox(MyReturnStr1.Msg)
                                 Else
@@ -145,8 +143,7 @@ Partial Public Class MainForm
                 ' Items whose FrameID starts with N are stored in the network table, the rest in
                 ' the Access table. The link column is cleared in whichever holds the item.
                 If Strings.Left(UDate.mySet.Tables("F01").Select("FID='" & myItem.Tag & "'")(0)("FrameID"), 1) = "N" Then
-                    Dim net As New ReturnStr
-                    net = d.ExecuteNonQuery("update " & s & " set " & _
+                    Dim net As ReturnStr = d.ExecuteNonQuery("update " & s & " set " & _
                         FIDIE & "='' where  FID ='" & Replace(CStr(myItem.Tag), "'", "''") & "'", myPass.ServiceStr("１改文件链接"))
                     If net.Result Then
                         With UDate.mySet.Tables("F01").Select("FID='" & myItem.Tag & "'")(0)

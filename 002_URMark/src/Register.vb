@@ -11,8 +11,6 @@ Public Class Register
     End Sub
 
     Private Sub Register_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim Mydir As New DirectoryInfo(Application.StartupPath)
-
         Label17.Text = "登录密码,6-" & UDate.PWLong & "位"
     End Sub
 
@@ -92,8 +90,7 @@ Public Class Register
                     MsgBox("此用户名已存在!请换其他的用户名再试!", vbOKOnly + vbExclamation, "用户名已存在")
                     TextBox1.Focus()
                 Else
-                    Dim MyReturn1 As New ReturnStr
-                    MyReturn1 = myData1.ExecuteNonQuery("insert into P01 (UID,UName,UPass,MaxFileNum,UMail,RegTime,UState,LogCount,SaveSite,MainPage,KillLinks) values('" & _
+                    Dim MyReturn1 As ReturnStr = myData1.ExecuteNonQuery("insert into P01 (UID,UName,UPass,MaxFileNum,UMail,RegTime,UState,LogCount,SaveSite,MainPage,KillLinks) values('" & _
                            TextBox1.Text & "','" & _
                            Replace(TextBox4.Text, "'", "''") & "','" & _
                            myPass.DesIn(TextBox2.Text, myPass.PassOut(UDate.myKey)) & "'," & _
@@ -103,8 +100,7 @@ Public Class Register
                     If MyReturn1.Result = False Then
                         MsgBox("注册失败!请检查网络后重试!", vbOKOnly + vbExclamation, "注册失败")
                     Else
-                        Dim MyReturn2 As New ReturnStr
-                        MyReturn2 = myData1.ExecuteNonQuery("update UMSys set UserCount=UserCount+1 where Used=1 ", myPass.ServiceStr("０改用户统计"))
+                        Dim MyReturn2 As ReturnStr = myData1.ExecuteNonQuery("update UMSys set UserCount=UserCount+1 where Used=1 ", myPass.ServiceStr("０改用户统计"))
                         If MyReturn2.Result = False Then
                             MsgBox(MyReturn2.Msg, vbOKOnly)
                         End If
