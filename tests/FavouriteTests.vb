@@ -1,7 +1,7 @@
 Imports URMark
 Imports Xunit
 
-'A4 properties, A5 delete, A6 recycle bin, A9 recharge: through MainForm's menus.
+'Properties, delete, the recycle bin and recharge, through MainForm's menus.
 Public Class FavouriteTests
     Private ReadOnly myPass As New Password
 

@@ -2,7 +2,7 @@ Imports System.IO
 Imports URMark
 Imports Xunit
 
-'A7: the IE favourites sets in the Favorites folder, clearing links, and the folder's watchers.
+'The IE favourites sets in the Favorites folder, clearing links, and the folder's watchers.
 Public Class IETests
     Private ReadOnly myPass As New Password
     Private ReadOnly Fav As String = Path.Combine(Stand.Dir, "Favorites" & Guid.NewGuid.ToString("N"))

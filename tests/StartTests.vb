@@ -2,7 +2,7 @@ Imports System.Web.Services.Protocols
 Imports URMark
 Imports Xunit
 
-'A1 sign in, A2 register, A3 browse, and the service protocol beneath them.
+'Sign-in, registration and browsing, and the service protocol beneath them.
 Public Class StartTests
     Private ReadOnly myPass As New Password
 

@@ -1,7 +1,7 @@
 Imports URMark
 Imports Xunit
 
-'A8: password change, automatic login and settings, through MainForm's Tools menu.
+'Password change, automatic login and settings, through MainForm's Tools menu.
 Public Class ToolTests
     Private ReadOnly myPass As New Password
 

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports Xunit
 
-'U1: update.exe, run as a program of its own against the stand-in server.
+'update.exe, run as a program of its own against the stand-in server.
 Public Class UpdateTests
     Private Shared ReadOnly UpdateDir As String = Path.Combine(Stand.Files, "urmark", "files", "update")
 
