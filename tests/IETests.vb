@@ -67,19 +67,41 @@ Public Class IETests
         f.Dispose()
     End Sub
 
-    <Fact>
-    Public Sub AUrlFileDeletedFromTheFavoritesFolderClearsItsLink()
-        Dim Inner As String = Nothing, Root As String = Nothing
-        Dim f As MainForm = Open(Inner, Root)
-        f.MenuItem14.PerformClick()
-        File.Delete(Path.Combine(Fav, "Work", "inner.url"))
-        Dim Until As Date = Now.AddSeconds(10)
-        While Link(Inner) <> "" And Now < Until
+    'Pumps the form's events until Done, for at most Seconds.
+    Private Sub Pump(ByVal Done As Func(Of Boolean), Optional ByVal Seconds As Integer = 10)
+        Dim Until As Date = Now.AddSeconds(Seconds)
+        While Not Done() And Now < Until
             Application.DoEvents()
         End While
+    End Sub
+
+    <Fact>
+    Public Sub DeletionsInTheFavoritesFolderClearTheLinksOfWhatWasDeletedOnly()
+        Dim Inner As String = Nothing, Root As String = Nothing
+        'a favourite at the top of the set that has the name of the one in Work
+        Dim Top As String = Stand.Add("L", "inner", "I")
+        Dim f As MainForm = Open(Inner, Root)
+        f.MenuItem14.PerformClick()
+        'the folder's event alone, as when it comes before those of the files in it
+        f.FileSystemWatcher2.EnableRaisingEvents = False
+        Directory.Delete(Path.Combine(Fav, "Work"), True)
+        Pump(Function() Link(Inner) = "")
+        f.FileSystemWatcher2.EnableRaisingEvents = True
         Assert.Equal("", Link(Inner))
-        Assert.DoesNotContain(Inner, Stand.List(f, f.TreeView1.Nodes(1)))
-        Assert.Contains(Root, Stand.List(f, f.TreeView1.Nodes(1)))
+        Assert.True(File.Exists(Path.Combine(Fav, "inner.url")))
+        Assert.Equal("I", Link(Top))
+
+        File.Delete(Path.Combine(Fav, "root.url"))
+        Pump(Function() Link(Root) = "")
+        Assert.Equal("", Link(Root))
+        Assert.DoesNotContain(Root, Stand.List(f, f.TreeView1.Nodes(1)))
+        Assert.Contains(Top, Stand.List(f, f.TreeView1.Nodes(1)))
+
+        'the tray's network favourites hold no IE set: a file deleted there clears no link
+        f.网络收藏夹ToolStripMenuItem.PerformClick()
+        File.Delete(Path.Combine(Fav, "inner.url"))
+        Pump(Function() False, 2)
+        Assert.Equal("I", Link(Top))
         f.Dispose()
     End Sub
 

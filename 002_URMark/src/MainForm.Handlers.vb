@@ -387,15 +387,15 @@ Partial Public Class MainForm
         WriteFavorites(UDate.mySet.Tables("F01").Select("FrameID like '" & IIf(sender Is 网络收藏夹ToolStripMenuItem, "N", "L") & "%'"), "FrameID")
     End Sub
 
-    '清空收藏夹目录后写进 Rows，FrameStr 列给出目录层次；其间两个监视器不报删除
+    '清空收藏夹目录后写进 Rows，FrameStr 列给出目录层次；其间两个监视器不报删除，写的不是IE收藏夹(按 FrameID)时其后也不报
     Private Sub WriteFavorites(ByVal Rows() As DataRow, ByVal FrameStr As String)
         Dim ya As New YwFiles
         FileSystemWatcher1.EnableRaisingEvents = False
         FileSystemWatcher2.EnableRaisingEvents = False
         ya.DelPath(UDate.FavoritePathStr)
         ya.Rows2Path(Rows, UDate.FavoritePathStr, FrameStr)
-        FileSystemWatcher1.EnableRaisingEvents = True
-        FileSystemWatcher2.EnableRaisingEvents = True
+        FileSystemWatcher1.EnableRaisingEvents = FrameStr = FIDIE
+        FileSystemWatcher2.EnableRaisingEvents = FrameStr = FIDIE
     End Sub
 
     Private Sub M2_ClearLink_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles M2_ClearLink.Click
@@ -439,11 +439,11 @@ Partial Public Class MainForm
         If Rows.Length > 0 Then TVSelect()
     End Sub
 
-    '删去了目录：清除它和其中各收藏的IE链接
+    '删去了目录：清除它和其中各收藏的IE链接，先深后浅、先收藏后目录，使各路径仍能由其上的目录求得
     Private Sub FileSystemWatcher1_Deleted(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs) Handles FileSystemWatcher1.Deleted
         Dim Rows() As DataRow = LinkedRows("D", e.FullPath)
         For Each myDir As DataRow In Rows
-            For Each myRow As DataRow In UDate.mySet.Tables("F01").Select(FIDIE & " like '" & myDir(FIDIE) & "%'")
+            For Each myRow As DataRow In UDate.mySet.Tables("F01").Select(FIDIE & " like '" & myDir(FIDIE) & "%'", FIDIE & " DESC, Type DESC")
                 ClearLink(myRow)
             Next
         Next
